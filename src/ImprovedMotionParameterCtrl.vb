@@ -52,7 +52,7 @@ Partial Public Class ImprovedMotionParameterCtrl
 
     End Sub
 
-    Private Sub ImproveMotionParameterCtlr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ImprovedMotionParameterCtrl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim DoubValue As Double
         DoubValue = Read_ACC_Value()
         ' If the controller value is zero or negative, the slider range, the language strings and

@@ -281,14 +281,14 @@ Partial Public Class ImprovedMotionParameterCtrl
     ''' existierenden Applikationen hindurchgewechselt werden.
     ''' Diese Subroutine handelt diese Benutzerinteraktion ab.
     ''' </summary>
-    ''' <param name="index">Gibt die Richtung an in die weitergeschaltet wird.
+    ''' <param name="direction">Gibt die Richtung an in die weitergeschaltet wird.
     ''' -1 bedeutet also "UP" während +1 "DOWN" bedeutet</param>
     ''' <remarks></remarks>
-    Private Sub RB_Change(ByVal index As Integer)
+    Private Sub RB_Change(ByVal direction As Integer)
         ' Plus (+1) steps in on-screen order, Glue, Arc, Spot, Gripper, Default, and then wraps to
         ' Glue. Minus (-1) steps the other way. If no button is checked, nothing changes.
         If Me.RB_Glue.Checked Then
-            If index = 1 Then
+            If direction = 1 Then
                 Me.RB_Arc.Checked = True
                 Me.RB_Arc.Focus()
             Else
@@ -296,7 +296,7 @@ Partial Public Class ImprovedMotionParameterCtrl
                 Me.RB_Default.Focus()
             End If
         ElseIf Me.RB_Arc.Checked Then
-            If index = 1 Then
+            If direction = 1 Then
                 Me.RB_Spot.Checked = True
                 Me.RB_Spot.Focus()
             Else
@@ -304,7 +304,7 @@ Partial Public Class ImprovedMotionParameterCtrl
                 Me.RB_Glue.Focus()
             End If
         ElseIf Me.RB_Spot.Checked Then
-            If index = 1 Then
+            If direction = 1 Then
                 Me.RB_Gripper.Checked = True
                 Me.RB_Gripper.Focus()
             Else
@@ -312,7 +312,7 @@ Partial Public Class ImprovedMotionParameterCtrl
                 Me.RB_Arc.Focus()
             End If
         ElseIf Me.RB_Gripper.Checked Then
-            If index = 1 Then
+            If direction = 1 Then
                 Me.RB_Default.Checked = True
                 Me.RB_Default.Focus()
             Else
@@ -320,7 +320,7 @@ Partial Public Class ImprovedMotionParameterCtrl
                 Me.RB_Spot.Focus()
             End If
         ElseIf Me.RB_Default.Checked Then
-            If index = 1 Then
+            If direction = 1 Then
                 Me.RB_Glue.Checked = True
                 Me.RB_Glue.Focus()
             Else

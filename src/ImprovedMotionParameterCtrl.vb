@@ -25,8 +25,8 @@ Partial Public Class ImprovedMotionParameterCtrl
     ''' <remarks></remarks>
     Private robot As IRobot
 
-    'Aktueller Wert Beschleunigung
-    Private Sg_Act_ACC_Value As Double
+    ' Beschleunigung der zuletzt gewählten Applikation
+    Private Selected_ACC_Value As Double
 
     Private WithEvents AccelerationParamKeyButton As KUKARoboter.KRCModel.Commands.ParamKeyButton
     Private WithEvents ApplParamKeyButton As KUKARoboter.KRCModel.Commands.ParamKeyButton
@@ -60,7 +60,7 @@ Partial Public Class ImprovedMotionParameterCtrl
         If DoubValue > 0 Then
             InitTrackBar(ACC_Default_Value)
             SetLanguageStrings()
-            ' Checking this button raises its CheckedChanged handler, which sets Sg_Act_ACC_Value
+            ' Checking this button raises its CheckedChanged handler, which sets Selected_ACC_Value
             ' to the default preset and moves the slider there.
             RB_Default.Checked = True
         End If
@@ -93,7 +93,7 @@ Partial Public Class ImprovedMotionParameterCtrl
     ''' <remarks></remarks>
     Protected Overrides Sub OnApply()
         ' Writes the current slider position, including any fine-tuning. The last selected preset
-        ' in Sg_Act_ACC_Value is not what gets written.
+        ' in Selected_ACC_Value is not what gets written.
         Write_ACC_Value()
         MyBase.OnApply()
     End Sub
@@ -107,8 +107,8 @@ Partial Public Class ImprovedMotionParameterCtrl
     Private Sub RB_Default_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_Default.CheckedChanged
         ' CheckedChanged fires when a button is checked and also when it is unchecked. This
         ' handler does not test Checked, so it runs in both cases.
-        Sg_Act_ACC_Value = ACC_Default_Value
-        InitTrackBar(Sg_Act_ACC_Value)
+        Selected_ACC_Value = ACC_Default_Value
+        InitTrackBar(Selected_ACC_Value)
     End Sub
 
     ''' <summary>
@@ -118,8 +118,8 @@ Partial Public Class ImprovedMotionParameterCtrl
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub RB_Glue_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_Glue.CheckedChanged
-        Sg_Act_ACC_Value = ACC_Glue_Value
-        InitTrackBar(Sg_Act_ACC_Value)
+        Selected_ACC_Value = ACC_Glue_Value
+        InitTrackBar(Selected_ACC_Value)
     End Sub
 
     ''' <summary>
@@ -129,8 +129,8 @@ Partial Public Class ImprovedMotionParameterCtrl
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub RB_Arc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_Arc.CheckedChanged
-        Sg_Act_ACC_Value = ACC_Arc_Value
-        InitTrackBar(Sg_Act_ACC_Value)
+        Selected_ACC_Value = ACC_Arc_Value
+        InitTrackBar(Selected_ACC_Value)
     End Sub
 
     ''' <summary>
@@ -140,8 +140,8 @@ Partial Public Class ImprovedMotionParameterCtrl
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub RB_Spot_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_Spot.CheckedChanged
-        Sg_Act_ACC_Value = ACC_Spot_Value
-        InitTrackBar(Sg_Act_ACC_Value)
+        Selected_ACC_Value = ACC_Spot_Value
+        InitTrackBar(Selected_ACC_Value)
     End Sub
 
     ''' <summary>
@@ -151,8 +151,8 @@ Partial Public Class ImprovedMotionParameterCtrl
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub RB_Gripper_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_Gripper.CheckedChanged
-        Sg_Act_ACC_Value = ACC_Gripper_Value
-        InitTrackBar(Sg_Act_ACC_Value)
+        Selected_ACC_Value = ACC_Gripper_Value
+        InitTrackBar(Selected_ACC_Value)
     End Sub
 
     ''' <summary>
@@ -221,7 +221,7 @@ Partial Public Class ImprovedMotionParameterCtrl
             ' Slider or softkey adjustments that were not applied are lost.
             If Me.Visible Then
                 ' User control ist nun sichtbar, entsprechende Aktivitäten ausführen
-                InitTrackBar(Sg_Act_ACC_Value)
+                InitTrackBar(Selected_ACC_Value)
             End If
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)

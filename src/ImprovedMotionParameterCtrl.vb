@@ -53,11 +53,9 @@ Partial Public Class ImprovedMotionParameterCtrl
     End Sub
 
     Private Sub ImprovedMotionParameterCtrl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim DoubValue As Double
-        DoubValue = Read_ACC_Value()
         ' If the controller value is zero or negative, the slider range, the language strings and
         ' the default selection are all left unset.
-        If DoubValue > 0 Then
+        If Read_ACC_Value() > 0 Then
             InitTrackBar(ACC_Default_Value)
             SetLanguageStrings()
             ' Checking this button raises its CheckedChanged handler, which sets Selected_ACC_Value
@@ -175,9 +173,7 @@ Partial Public Class ImprovedMotionParameterCtrl
         ' The slider works in tenths of the controller value, so the raw position is divided by 10
         ' before it is written to DEF_ACC_CP. For example, position 100 is written as 10 and
         ' position 23 as 2.3.
-        Dim DoubNewValue As Double = Math.Round(AccelerationTrackBar.Value / 10, 2)
-
-        robot.KRLVariables.Item("DEF_ACC_CP").RawValue = DoubNewValue
+        robot.KRLVariables.Item("DEF_ACC_CP").RawValue = Math.Round(AccelerationTrackBar.Value / 10, 2)
         ' Reads the value back so the label shows what the controller now holds, not just what was
         ' sent.
         LabelAcceleration.Text = GetLanguageString("CurrentACC") & Read_ACC_Value()
@@ -195,8 +191,7 @@ Partial Public Class ImprovedMotionParameterCtrl
         Try
             ' Uses the same tenths scale as Write_ACC_Value, so the label shows the value that
             ' OnApply would write.
-            Dim DoubTrackBarVal As Double = Math.Round(AccelerationTrackBar.Value / 10, 2)
-            LabelNewAcceleration.Text = GetLanguageString("NewACC") & (DoubTrackBarVal)
+            LabelNewAcceleration.Text = GetLanguageString("NewACC") & Math.Round(AccelerationTrackBar.Value / 10, 2)
 
             ' Der Wert in der Parametertaste wird aktualisiert
             thisPlugInDisplay.ParamKeyBar.Item(2).Value = CType(AccelerationTrackBar.Value / 10, String)
@@ -380,9 +375,7 @@ Partial Public Class ImprovedMotionParameterCtrl
     ''' <remarks></remarks>
     Private Sub SetLanguageStrings()
         Try
-            Dim DoubValue As Double
-            DoubValue = Read_ACC_Value()
-            LabelAcceleration.Text = GetLanguageString("CurrentACC") & DoubValue.ToString
+            LabelAcceleration.Text = GetLanguageString("CurrentACC") & Read_ACC_Value().ToString
             ' Shows the default preset, not the current slider position. A language change
             ' therefore resets this label until the slider moves again.
             LabelNewAcceleration.Text = GetLanguageString("NewACC") & (ACC_Default_Value / 10).ToString
